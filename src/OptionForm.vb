@@ -39,9 +39,9 @@ Public Class OptionForm
     Private Sub ButtonOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOK.Click
         ' point of appearance
         MainForm.myFontName = FontComboBox.SelectedItem.ToString
-        EACtranslator.Settings.SetSetting(Settings.settingKey.FontName, MainForm.myFontName)
+        Global.EACtranslator.Settings.SetSetting(Settings.settingKey.FontName, MainForm.myFontName)
         MainForm.myFontSize = SizeComboBox.SelectedItem.ToString
-        EACtranslator.Settings.SetSetting(Settings.settingKey.FontSize, MainForm.myFontSize)
+        Global.EACtranslator.Settings.SetSetting(Settings.settingKey.FontSize, MainForm.myFontSize)
         ' Applied after both name and size are set, so the main form gets them together.
         MainForm.SetFont()
 
@@ -49,23 +49,23 @@ Public Class OptionForm
         MainForm.myTranslator.MessageLength = LengthTextBox.Text
         ' Saved from the property rather than the text box, so the stored text is the value the
         ' translator holds.
-        EACtranslator.Settings.SetSetting(Settings.settingKey.MessageLength, MainForm.myTranslator.MessageLength.ToString)
+        Global.EACtranslator.Settings.SetSetting(Settings.settingKey.MessageLength, MainForm.myTranslator.MessageLength.ToString)
         MainForm.myTranslator.RestrictedHeader = HeaderTextBox.Text
-        EACtranslator.Settings.SetSetting(Settings.settingKey.RestrictedWordsHeader, MainForm.myTranslator.RestrictedHeader)
+        Global.EACtranslator.Settings.SetSetting(Settings.settingKey.RestrictedWordsHeader, MainForm.myTranslator.RestrictedHeader)
         MainForm.myTranslator.LFChar = LFTextBox.Text
-        EACtranslator.Settings.SetSetting(Settings.settingKey.LFChar, MainForm.myTranslator.LFChar)
+        Global.EACtranslator.Settings.SetSetting(Settings.settingKey.LFChar, MainForm.myTranslator.LFChar)
         MainForm.myTranslator.QuoteChar = QuoteTextBox.Text
-        EACtranslator.Settings.SetSetting(Settings.settingKey.QuoteChar, MainForm.myTranslator.QuoteChar)
+        Global.EACtranslator.Settings.SetSetting(Settings.settingKey.QuoteChar, MainForm.myTranslator.QuoteChar)
         MainForm.myTranslator.SectionSharp = SectionTextBox.Text
-        EACtranslator.Settings.SetSetting(Settings.settingKey.SectionHeader, MainForm.myTranslator.SectionSharp)
+        Global.EACtranslator.Settings.SetSetting(Settings.settingKey.SectionHeader, MainForm.myTranslator.SectionSharp)
         MainForm.ftpURL = FTPTextBox.Text
-        EACtranslator.Settings.SetSetting(Settings.settingKey.FtpLocation, MainForm.ftpURL)
+        Global.EACtranslator.Settings.SetSetting(Settings.settingKey.FtpLocation, MainForm.ftpURL)
         MainForm.helpURL = HelpTextBox.Text
-        EACtranslator.Settings.SetSetting(Settings.settingKey.HelpLocation, MainForm.helpURL)
+        Global.EACtranslator.Settings.SetSetting(Settings.settingKey.HelpLocation, MainForm.helpURL)
 
         MainForm.useLastFolder = FolderCheckBox.Checked
         ' CStr turns the flag into "True" or "False".
-        EACtranslator.Settings.SetSetting(Settings.settingKey.UseLastFolder, CStr(MainForm.useLastFolder))
+        Global.EACtranslator.Settings.SetSetting(Settings.settingKey.UseLastFolder, CStr(MainForm.useLastFolder))
     End Sub
 
 #End Region
