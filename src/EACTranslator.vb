@@ -154,10 +154,11 @@ Public Class EACTranslator
           newLineSt = Replace(newLineSt, sQuote, String.Concat(vbQuote))
           originalMessages.Add(sID, newLineSt)
           sectionMessages.Add(sID, currentSection)
-          ' Continuation lines are not stored, because SaveFile rewraps every message.
-          EACLines.Add(CStr(lineId), sID)
+          ' Continuation lines are not stored, because SaveFile rewraps every message. Each line is
+          ' keyed by its own line number, so no two lines share a key.
+          EACLines.Add(CStr(actualId), sID)
         Else
-          EACLines.Add(CStr(lineId), currentMsg)
+          EACLines.Add(CStr(actualId), currentMsg)
           ' A section banner is three lines: header, name, header. The first header sets status 1,
           ' the name line sets status 2, and the closing header resets to 0.
           If status = 1 Then
@@ -211,7 +212,7 @@ Public Class EACTranslator
     Dim newLineSt As String
     Dim currentLine As String
     Dim maxLines As Integer
-    translationMessages.Clear()
+    stringCollection.Clear()
     Dim msgFile As Collections.Specialized.NameValueCollection = New Collections.Specialized.NameValueCollection
 
     Using srcfile As System.IO.StreamReader = New System.IO.StreamReader(fileName, GetFileEncoding(fileName), True)
@@ -317,10 +318,12 @@ Public Class EACTranslator
   Public Sub CheckModifications(ByVal oldFile As String, ByVal newFile As String)
     Dim newMessages As New Collections.Specialized.NameValueCollection
     Dim oldMessages As New Collections.Specialized.NameValueCollection
+    modifiedMessages.Clear()
     If ReadFile(oldFile, oldMessages) And ReadFile(newFile, newMessages) Then
       Dim oKey As String
       For Each oKey In newMessages.AllKeys
         If newMessages(oKey) <> oldMessages(oKey) Then
+          modifiedMessages.Add(oKey, newMessages(oKey))
         End If
       Next
     End If
