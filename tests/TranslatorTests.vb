@@ -2,15 +2,6 @@ Public Class TranslatorTests
 
     Private Shared ReadOnly Banner As String = New String("#"c, 52)
 
-    ''' <summary>
-    ''' Writes lines to a new temporary file and returns its name.
-    ''' </summary>
-    Shared Function MakeFile(ByVal ParamArray lines() As String) As String
-        Dim fileName As String = IO.Path.GetTempFileName()
-        IO.File.WriteAllLines(fileName, lines)
-        Return fileName
-    End Function
-
     Shared ReadOnly Sample() As String = {Banner, "#" & Space(50) & "#", "#  Language file" & Space(35) & "#", "#" & Space(50) & "#", Banner, "",
         "#    DEMO", "", Banner, "# General #", Banner, "",
         "     1 = ""English""", "     2 = ""English""", "     3 = ""0409""", "     4 = ""00000000""", "    40 = ""Version 1.0 / 001"""}

@@ -19,6 +19,26 @@ Module UI
         End Get
     End Property
 
+    Private serverAddress As String
+
+    ''' <summary>
+    ''' The address of the stand-in server (stubs/StubServer), started on a free port of this
+    ''' machine on first use.
+    ''' </summary>
+    Public ReadOnly Property Server As String
+        Get
+            If serverAddress Is Nothing Then
+                Dim probe As New System.Net.Sockets.TcpListener(System.Net.IPAddress.Loopback, 0)
+                probe.Start()
+                Dim port As Integer = CType(probe.LocalEndpoint, System.Net.IPEndPoint).Port
+                probe.Stop()
+                StubServer.Program.Serve(port, IO.Path.Combine(Stubs, "langver"))
+                serverAddress = "http://127.0.0.1:" & port & "/"
+            End If
+            Return serverAddress
+        End Get
+    End Property
+
     Sub Run(ByVal body As Action)
         SyncLock jobs
             If worker Is Nothing Then
@@ -47,7 +67,7 @@ Module UI
                          done.Set()
                      End Try
                  End Sub)
-        done.WaitOne()
+        If Not done.WaitOne(60000) Then Throw New TimeoutException("The test did not end within a minute; a dialog may be waiting.")
         If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
     End Sub
 
@@ -65,6 +85,15 @@ Module UI
         My.Forms.MainForm.Show()
         Application.DoEvents()
         Return My.Forms.MainForm
+    End Function
+
+    ''' <summary>
+    ''' Writes lines to a new temporary file and returns its name.
+    ''' </summary>
+    Function MakeFile(ByVal ParamArray lines() As String) As String
+        Dim fileName As String = IO.Path.GetTempFileName()
+        IO.File.WriteAllLines(fileName, lines)
+        Return fileName
     End Function
 
     ''' <summary>
@@ -87,7 +116,12 @@ Module UI
                                    For Each form As Form In Application.OpenForms.Cast(Of Form).ToList()
                                        If form.Modal Then
                                            timer.Stop()
-                                           form.DialogResult = result
+                                           If fileName Is Nothing Then
+                                               form.DialogResult = result
+                                           Else
+                                               form.Controls.OfType(Of ComboBox)().First(Function(box) box.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
+                                               form.AcceptButton.PerformClick()
+                                           End If
                                        End If
                                    Next
                                End Sub
