@@ -382,14 +382,15 @@ Public Class MainForm
             .SelectionFont = New Font(.SelectionFont, FontStyle.Regular)
             .Text = myTranslator.originalMessages(currentPosition)
 
-            ' Find selects each whole-word match, so the color and font lines apply to that match.
-            ' The search then resumes past it. The firstCursor test ends the loop if Find returns
-            ' the first hit again.
+            ' Each whole-word match is selected (Find does not select it under Mono), so the color
+            ' and font lines apply to that match. The search then resumes past it. The firstCursor
+            ' test ends the loop if Find returns the first hit again.
             For Each mySearch As String In myTranslator.restrictedWords
                 cursor = .Find(mySearch, RichTextBoxFinds.WholeWord)
                 Dim firstCursor As Integer
                 firstCursor = cursor
                 Do Until cursor < 0
+                    .Select(cursor, Len(mySearch))
                     .SelectionColor = System.Drawing.Color.Red
                     .SelectionFont = New Font(.SelectionFont, FontStyle.Bold)
                     cursor += Len(mySearch)

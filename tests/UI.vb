@@ -8,6 +8,9 @@ Module UI
 
     Private ReadOnly jobs As New Concurrent.BlockingCollection(Of Action)
     Private worker As Threading.Thread
+    Private ReadOnly answers As New Queue(Of Action(Of Form))
+    Private answerTimer As Timer
+    Private serverAddress As String
 
     Public ReadOnly Property Stubs As String
         Get
@@ -19,7 +22,11 @@ Module UI
         End Get
     End Property
 
-    Private serverAddress As String
+    Public ReadOnly Property HostEnglish As String
+        Get
+            Return IO.Path.Combine(Stubs, "host", "Languages", "English.txt")
+        End Get
+    End Property
 
     ''' <summary>
     ''' The address of the stand-in server (stubs/StubServer), started on a free port of this
@@ -39,9 +46,28 @@ Module UI
         End Get
     End Property
 
+    ''' <summary>
+    ''' Hands out the program's resources as they are, each bitmap tagged with its name, so that a
+    ''' test can tell which one the code picked among the blank placeholders.
+    ''' </summary>
+    Private Class TaggingResourceManager
+        Inherits Resources.ResourceManager
+
+        Sub New()
+            MyBase.New("EACtranslator.Resources", GetType(UI).Assembly)
+        End Sub
+
+        Public Overrides Function GetObject(ByVal name As String, ByVal culture As Globalization.CultureInfo) As Object
+            Dim value As Object = MyBase.GetObject(name, culture)
+            If TypeOf value Is Bitmap Then CType(value, Bitmap).Tag = name
+            Return value
+        End Function
+    End Class
+
     Sub Run(ByVal body As Action)
         SyncLock jobs
             If worker Is Nothing Then
+                GetType(UI).Assembly.GetType("EACtranslator.My.Resources.Resources").GetField("resourceMan", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, New TaggingResourceManager)
                 worker = New Threading.Thread(Sub()
                                                   For Each job As Action In jobs.GetConsumingEnumerable()
                                                       job()
@@ -60,6 +86,9 @@ Module UI
                      Catch ex As Exception
                          failure = ex
                      Finally
+                         If answerTimer IsNot Nothing Then answerTimer.Dispose()
+                         answerTimer = Nothing
+                         answers.Clear()
                          For Each form As Form In Application.OpenForms.Cast(Of Form).ToList()
                              form.Dispose()
                          Next
@@ -97,35 +126,57 @@ Module UI
     End Function
 
     ''' <summary>
-    ''' Calls a private member of the form, as its handler does.
+    ''' Calls a non-public member of the control, as its handler or the system does.
     ''' </summary>
     Function CallPrivate(ByVal target As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
         Return target.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, args)
     End Function
 
-    Function Field(ByVal target As Object, ByVal name As String) As Object
-        Return target.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(target)
-    End Function
+    ''' <summary>
+    ''' Types a message number into "Message number".
+    ''' </summary>
+    Sub GoToMessage(ByVal form As MainForm, ByVal number As String)
+        form.MsgNrTextBox.Text = number
+        CallPrivate(form.MsgNrTextBox, "OnKeyUp", New KeyEventArgs(Keys.D0))
+    End Sub
 
     ''' <summary>
-    ''' Answers the next modal dialog from a timer: a file dialog gets fileName, a box gets result.
+    ''' Queues a handler for the next modal dialog; a timer hands it the dialog when it shows.
+    ''' </summary>
+    Sub OnDialog(ByVal handler As Action(Of Form))
+        answers.Enqueue(handler)
+        If answerTimer Is Nothing Then
+            answerTimer = New Timer With {.Interval = 100}
+            AddHandler answerTimer.Tick, Sub()
+                                             Dim dialog As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(form) form.Modal And form.Visible)
+                                             If dialog IsNot Nothing And answers.Count > 0 Then answers.Dequeue()(dialog)
+                                         End Sub
+            answerTimer.Start()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Answers the next modal dialog: a file dialog gets fileName, a box gets result.
     ''' </summary>
     Sub Answer(ByVal result As DialogResult, Optional ByVal fileName As String = Nothing)
-        Dim timer As New Timer With {.Interval = 200}
-        AddHandler timer.Tick, Sub()
-                                   For Each form As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                       If form.Modal Then
-                                           timer.Stop()
-                                           If fileName Is Nothing Then
-                                               form.DialogResult = result
-                                           Else
-                                               form.Controls.OfType(Of ComboBox)().First(Function(box) box.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
-                                               form.AcceptButton.PerformClick()
-                                           End If
-                                       End If
-                                   Next
-                               End Sub
-        timer.Start()
+        OnDialog(Sub(dialog)
+                     If fileName Is Nothing Then
+                         dialog.DialogResult = result
+                     Else
+                         FileNameBox(dialog).Text = fileName
+                         dialog.AcceptButton.PerformClick()
+                     End If
+                 End Sub)
     End Sub
+
+    Function FileNameBox(ByVal dialog As Form) As ComboBox
+        Return dialog.Controls.OfType(Of ComboBox)().First(Function(box) box.DropDownStyle = ComboBoxStyle.DropDown)
+    End Function
+
+    ReadOnly Property Pending As Integer
+        Get
+            Return answers.Count
+        End Get
+    End Property
 
 End Module
