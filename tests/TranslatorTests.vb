@@ -32,4 +32,76 @@ Public Class TranslatorTests
         Assert.Equal("Deutsch", translator.modifiedMessages("ID2"))
     End Sub
 
+    <Fact>
+    Sub MessageLength_KeepsTheOldValueOutside21To199()
+        Dim translator As New EACTranslator
+        translator.MessageLength = 20
+        Assert.Equal(60, translator.MessageLength)
+        translator.MessageLength = 21
+        Assert.Equal(21, translator.MessageLength)
+        translator.MessageLength = 199
+        Assert.Equal(199, translator.MessageLength)
+        translator.MessageLength = 200
+        Assert.Equal(199, translator.MessageLength)
+    End Sub
+
+    <Fact>
+    Sub SaveFile_WrapsLongMessagesAtASpaceOrHard()
+        Dim atSpace As String = New String("a"c, 55) & " " & New String("b"c, 10)
+        Dim fileName As String = MakeFile("     1 = """ & New String("c"c, 60) & """", "     2 = """ & atSpace & """", "     3 = """ & New String("x"c, 130) & """")
+        Dim translator As New EACTranslator
+        translator.ReadOriginalFile(fileName)
+        translator.ReadTranslationFile(fileName)
+        translator.SaveFile(fileName)
+        Assert.Equal({"     1 = """ & New String("c"c, 60) & """",
+                      "     2 = """ & New String("a"c, 55) & " ""+", "         """ & New String("b"c, 10) & """",
+                      "     3 = """ & New String("x"c, 60) & """+", "         """ & New String("x"c, 60) & """+", "         """ & New String("x"c, 10) & """"},
+                     IO.File.ReadAllLines(fileName))
+    End Sub
+
+    <Fact>
+    Sub ReadAndSave_JoinContinuationLinesAndTurnTheCodesIntoCharactersAndBack()
+        Dim translator As New EACTranslator
+        translator.ReadOriginalFile(UI.HostEnglish)
+        translator.ReadTranslationFile(UI.HostEnglish)
+        Dim expected As String = "This message is long enough to be written on more than one line when it is saved, and it holds a line feed" & vbLf & "and a ""quoted"" word."
+        Assert.Equal(expected, translator.originalMessages("ID13"))
+        Assert.Equal(expected, translator.translationMessages("ID13"))
+
+        Dim fileName As String = MakeFile()
+        translator.SaveFile(fileName)
+        Dim saved As String = IO.File.ReadAllText(fileName)
+        Assert.Contains("feed\nand", saved)
+        Assert.Contains("\""quoted\""", saved)
+        translator.ReadTranslationFile(fileName)
+        Assert.Equal(expected, translator.translationMessages("ID13"))
+    End Sub
+
+    <Fact>
+    Sub ReadOriginalFile_TakesSectionNamesAndRestrictedWordsFromTheBanners()
+        Dim translator As New EACTranslator
+        translator.ReadOriginalFile(UI.HostEnglish)
+        Assert.Equal("General", translator.sectionMessages("ID4"))
+        Assert.Equal("Main window", translator.sectionMessages("ID10"))
+        Assert.Equal("About", translator.sectionMessages("ID40"))
+        Assert.Contains("CD", translator.restrictedWords)
+        Assert.Contains("Track", translator.restrictedWords)
+        Assert.DoesNotContain("General", translator.restrictedWords)
+    End Sub
+
+    <Fact>
+    Sub GetFileEncoding_FollowsTheByteOrderMark()
+        Dim translator As New EACTranslator
+        Dim encodingOf As Func(Of Byte(), Text.Encoding) = Function(bytes)
+                                                              Dim fileName As String = MakeFile()
+                                                              IO.File.WriteAllBytes(fileName, bytes)
+                                                              Return translator.GetFileEncoding(fileName)
+                                                          End Function
+        Assert.Equal(Text.Encoding.UTF8, encodingOf({&HEF, &HBB, &HBF, 65}))
+        Assert.Equal(Text.Encoding.Unicode, encodingOf({&HFE, &HFF, 0, 65}))
+        Assert.Equal(Text.Encoding.UTF32, encodingOf({0, 0, &HFE, &HFF}))
+        Assert.Equal(Text.Encoding.UTF7, encodingOf({&H2B, &H2F, &H76, 65}))
+        Assert.Equal(Text.Encoding.Default, encodingOf({65}))
+    End Sub
+
 End Class
