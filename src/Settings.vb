@@ -27,8 +27,9 @@ Public Class Settings
     ''' </summary>
     Private Shared Function ReadOptions() As Dictionary(Of String, String)
         Dim options As New Dictionary(Of String, String)
-        If IO.File.Exists(OptionFile()) Then
-            For Each optionLine As String In IO.File.ReadAllLines(OptionFile(), Text.Encoding.UTF8)
+        Dim fileName As String = OptionFile()
+        If IO.File.Exists(fileName) Then
+            For Each optionLine As String In IO.File.ReadAllLines(fileName, Text.Encoding.UTF8)
                 Dim separator As Integer = optionLine.IndexOf("="c)
                 If separator > 0 Then options(optionLine.Substring(0, separator)) = optionLine.Substring(separator + 1)
             Next
@@ -59,8 +60,9 @@ Public Class Settings
     ''' Deletes the option file. True when there was one to delete.
     ''' </summary>
     Public Shared Function DelSetting() As Boolean
-        If Not IO.File.Exists(OptionFile()) Then Return False
-        IO.File.Delete(OptionFile())
+        Dim fileName As String = OptionFile()
+        If Not IO.File.Exists(fileName) Then Return False
+        IO.File.Delete(fileName)
         Return True
     End Function
 

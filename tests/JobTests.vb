@@ -3,8 +3,6 @@
 ''' </summary>
 Public Class JobTests
 
-    Private Shared ReadOnly GermanFile As String = IO.Path.Combine(UI.Stubs, "langver", "EAC_German_001.txt")
-
     ''' <summary>
     ''' A copy of the host's English file, to be opened as the translation.
     ''' </summary>
@@ -68,7 +66,7 @@ Public Class JobTests
     Sub OpenAsTranslation_ShowsItAndOffersTheOriginalsVersion()
         UI.Run(Sub()
                    Dim form As MainForm = UI.Start()
-                   UI.Answer(DialogResult.OK, GermanFile)
+                   UI.Answer(DialogResult.OK, UI.GermanFile)
                    form.OpenTranslationMenu.PerformClick()
                    Assert.Equal(0, UI.Pending)
                    Assert.Equal("Deutsch", form.TranslationRichTextBox.Text)

@@ -29,6 +29,15 @@ Module UI
     End Property
 
     ''' <summary>
+    ''' The German original that the stand-in server serves, also opened as a translation.
+    ''' </summary>
+    Public ReadOnly Property GermanFile As String
+        Get
+            Return IO.Path.Combine(Stubs, "langver", "EAC_German_001.txt")
+        End Get
+    End Property
+
+    ''' <summary>
     ''' The address of the stand-in server (stubs/StubServer), started on a free port of this
     ''' machine on first use.
     ''' </summary>

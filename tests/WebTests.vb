@@ -1,13 +1,11 @@
 Public Class WebTests
 
-    Private Shared ReadOnly GermanFile As String = IO.Path.Combine(UI.Stubs, "langver", "EAC_German_001.txt")
-
     <Fact>
     Sub GetBingTranslation_FillsTheTranslationWithTheServiceReply()
         UI.Run(Sub()
                    Dim form As MainForm = UI.Start()
                    My.Settings("EACtranslator_net_bing_api_BingService") = UI.Server & "soap.asmx"
-                   form.myTranslator.ReadTranslationFile(GermanFile)
+                   form.myTranslator.ReadTranslationFile(UI.GermanFile)
                    form.GetbTranslationMenu.PerformClick()
                    Assert.Equal("[de] English", form.TranslationRichTextBox.Text)
                    Assert.Equal("[de] English", form.myTranslator.translationMessages("ID1"))
@@ -20,7 +18,7 @@ Public Class WebTests
                    Dim form As MainForm = UI.Start("FtpLocation", UI.Server & "langver/")
                    Dim downloaded As String = IO.Path.Combine(Settings.GetUserDataPath(), "EAC_001.txt")
                    IO.File.Delete(downloaded)
-                   UI.Answer(DialogResult.OK, GermanFile)
+                   UI.Answer(DialogResult.OK, UI.GermanFile)
                    form.OpenTranslationMenu.PerformClick()
                    form.DownloadGermanToolStripMenuItem.PerformClick()
                    Assert.True(IO.File.Exists(downloaded))
