@@ -106,6 +106,7 @@ Public Class EACTranslator
     originalMessages.Clear()
     sectionMessages.Clear()
     EACLines.Clear()
+    restrictedWords.Clear()
     sectionHeader = StrDup(CInt(sharpNumber), "#")
     Dim msgFile As Collections.Specialized.NameValueCollection = New Collections.Specialized.NameValueCollection
 
@@ -304,7 +305,7 @@ Public Class EACTranslator
                 resultFile.WriteLine(Space(9) & """" & Left(newLine, cutPos) & """" & "+")
               End If
               newLine = Right(newLine, Len(newLine) - cutPos)
-            Loop While Len(newLine) >= msgMaxLength
+            Loop While Len(newLine) > msgMaxLength
             If newLine <> "" Then
               resultFile.WriteLine(Space(9) & """" & newLine & """")
             End If
@@ -356,7 +357,7 @@ Public Class EACTranslator
 
   Public Function GetRandomId(ByVal wordLength As Integer) As String
     Dim result As String
-    Dim rand As New Random
+    Static rand As New Random
     result = Hex(rand.NextDouble() * (16 ^ wordLength))
     ' Left-pads the hex text with zeros to wordLength characters.
     Return StrDup(wordLength - Len(result), "0") & result
@@ -367,15 +368,17 @@ Public Class EACTranslator
     ' buffer entries at zero.
     Dim encResult As Encoding = Encoding.Default
     Dim buffer(4) As Byte
-    Dim file As FileStream = New FileStream(srcFile, FileMode.Open)
+    Dim file As FileStream = New FileStream(srcFile, FileMode.Open, FileAccess.Read)
     file.Read(buffer, 0, 5)
     file.Close()
     If buffer(0) = &HEFS AndAlso buffer(1) = &HBBS AndAlso buffer(2) = &HBFS Then
       encResult = Encoding.UTF8
     ElseIf buffer(0) = &HFES AndAlso buffer(1) = &HFFS Then
+      encResult = Encoding.BigEndianUnicode
+    ElseIf buffer(0) = &HFFS AndAlso buffer(1) = &HFES Then
       encResult = Encoding.Unicode
     ElseIf buffer(0) = 0 AndAlso buffer(1) = 0 AndAlso buffer(2) = &HFES AndAlso buffer(3) = &HFFS Then
-      encResult = Encoding.UTF32
+      encResult = New UTF32Encoding(True, True)
     ElseIf buffer(0) = &H2BS AndAlso buffer(1) = &H2FS AndAlso buffer(2) = &H76S Then
       encResult = Encoding.UTF7
     End If

@@ -117,7 +117,9 @@ Public Class MainForm
         Dim ratio As Integer
 
         ' Every keystroke is written straight into translationMessages under the current key, so
-        ' the collection always mirrors the box. There is no separate commit step.
+        ' the collection always mirrors the box. There is no separate commit step. With no original
+        ' loaded there is no key to write under.
+        If myTranslator.originalMessages.Count = 0 Then Exit Sub
         myTranslator.translationMessages(myTranslator.originalMessages.GetKey(currentPosition)) = TranslationRichTextBox.Text
 
         ' Only a real change from the text ShowMessages loaded marks the file unsaved and records
@@ -271,7 +273,7 @@ Public Class MainForm
         If Not (useLastFolder) Then
             ' Registry.GetValue returns Nothing only when the key itself is absent, and then
             ' Documents is used. "Languages" is appended directly, so the stored path is expected
-            ' to end with a separator.
+            ' to end with a separator; a Languages folder that is missing falls back below.
             If Registry.GetValue("HKEY_CURRENT_USER\Software\AWSoftware\EAC", "InstallPath", "Empty") IsNot Nothing Then
                 defaultFolder = Registry.GetValue("HKEY_CURRENT_USER\Software\AWSoftware\EAC", "InstallPath", "Empty").ToString
                 defaultFolder += "Languages"
@@ -280,11 +282,11 @@ Public Class MainForm
             End If
         Else
             defaultFolder = Settings.GetSetting(Settings.settingKey.DefaultFolder)
-            ' A remembered folder that no longer exists falls back to Documents, so GetFiles in
-            ' Load gets an existing path.
-            If Not (Directory.Exists(defaultFolder)) Then
-                defaultFolder = My.Computer.FileSystem.SpecialDirectories.MyDocuments
-            End If
+        End If
+        ' A folder that does not exist (a remembered one that is gone, or an install path without
+        ' Languages) falls back to Documents, so GetFiles in Load gets an existing path.
+        If Not (Directory.Exists(defaultFolder)) Then
+            defaultFolder = My.Computer.FileSystem.SpecialDirectories.MyDocuments
         End If
 
         'Setting parameters
@@ -418,6 +420,7 @@ Public Class MainForm
         ' VB Trim removes spaces only, so tabs and line breaks are not counted. Example: "  Open "
         ' reports 2 spaces before and 1 after.
         If ((Len(tmpStr) - Len(Trim(tmpStr))) > 0) Then
+            LeftStatusLabel.Text = String.Empty
             editing = Len(tmpStr) - Len(LTrim(tmpStr))
             If editing > 0 Then LeftStatusLabel.Text = editing & " space(s) before the message. "
             editing = Len(tmpStr) - Len(RTrim(tmpStr))
@@ -464,7 +467,7 @@ Public Class MainForm
                 ' The loop stops on a blank translation or the last message. The position moves
                 ' only if the stop is really blank. Example: at 5 with no blanks after it, the
                 ' view stays at 5.
-                If currentPosition = myTranslator.originalMessages.Count - 1 Then
+                If currentPosition >= myTranslator.originalMessages.Count - 1 Then
                     Exit Sub
                 End If
                 Dim cursor As Integer = currentPosition
@@ -541,10 +544,10 @@ Public Class MainForm
                 Me.Text = My.Application.Info.Title & " - " & Path.GetFileName(tFileName)
                 ' ShowMessages above already copied the previous file's edit position into
                 ' backPosition. Both are cleared here because the freshly loaded file has no edits
-                ' yet.
+                ' yet; only an accepted version update leaves it unsaved.
                 lastPosition = -1
                 backPosition = -1
-                isFileSaved = True
+                isFileSaved = (myPrompt <> MsgBoxResult.Yes)
                 ' When remembering folders, both dialogs start in the translation's folder, and
                 ' that folder is saved on close.
                 If useLastFolder Then
@@ -727,10 +730,12 @@ Public Class MainForm
         If existFile Then
             Try
                 ' The file is stored as EAC_<version>.txt in the user data folder, overwriting any
-                ' earlier copy. A user cancel throws into the Catch.
+                ' earlier copy. A failure or a user cancel throws into the Catch, and no file is
+                ' returned.
                 finalFile = Settings.GetUserDataPath() & "\EAC_" & version & ".txt"
                 My.Computer.Network.DownloadFile(myURL, finalFile, "", "", True, 10, True, FileIO.UICancelOption.ThrowException)
             Catch ex As Exception
+                finalFile = String.Empty
                 MsgBox(ex.Message, MsgBoxStyle.Critical, "Download error")
             End Try
         End If
@@ -776,7 +781,7 @@ Public Class MainForm
         Dim translateFrom As Integer = 0
         ' ID3 is read as a hex LCID: "0407" gives 1031, which gives "de". A missing or zero value
         ' falls back to English as the source and the user's culture as the target. An unknown
-        ' LCID throws, and the request is abandoned.
+        ' LCID throws, and the request is abandoned with an error in the status bar.
         If myTranslator.originalMessages("ID3") IsNot Nothing Then translateFrom = Convert.ToInt32(myTranslator.originalMessages("ID3"), 16)
         Dim languageFrom As String = String.Empty
         Dim languageTo As String = String.Empty
@@ -794,6 +799,7 @@ Public Class MainForm
                 languageTo = New CultureInfo(translateFrom).TwoLetterISOLanguageName
             End If
         Catch
+            LeftStatusLabel.Text = "An error occur during the translation request to Bing."
             Exit Sub
         End Try
 
@@ -823,7 +829,7 @@ Public Class MainForm
                 End If
 
             Catch
-                LeftStatusLabel.Text = "An error occur during the translation request to Bing."
+                tmpStatus = "An error occur during the translation request to Bing."
             Finally
                 LeftStatusLabel.Text = tmpStatus
             End Try
@@ -916,7 +922,8 @@ Public Class MainForm
     End Sub
 
     Private Sub CheckDifferencesMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckDifferencesMenu.Click
-        myTranslator.CheckModifications("e:\EAC_English_001.txt", oFileName)
+        ' The open original is compared with the older original that the user picks.
+        If myOpenFileDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then myTranslator.CheckModifications(myOpenFileDialog.FileName, oFileName)
     End Sub
 
 

@@ -37,8 +37,8 @@ Public Class OptionForm
 
 #Region "Save + apply changes"
     Private Sub ButtonOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOK.Click
-        ' point of appearance
-        MainForm.myFontName = FontComboBox.SelectedItem.ToString
+        ' point of appearance; with no font selected, the current name is kept
+        If FontComboBox.SelectedItem IsNot Nothing Then MainForm.myFontName = FontComboBox.SelectedItem.ToString
         Global.EACtranslator.Settings.SetSetting(Settings.settingKey.FontName, MainForm.myFontName)
         MainForm.myFontSize = SizeComboBox.SelectedItem.ToString
         Global.EACtranslator.Settings.SetSetting(Settings.settingKey.FontSize, MainForm.myFontSize)

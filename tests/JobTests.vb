@@ -221,6 +221,14 @@ Public Class JobTests
                    Assert.Equal(12, form.TranslationRichTextBox.Font.Size)
                    Assert.Equal(80, form.myTranslator.MessageLength)
                    Assert.Equal("80", Settings.GetSetting(Settings.settingKey.MessageLength))
+
+                   ' A stored font that is not installed is kept when OK is pressed.
+                   form.Close()
+                   form = UI.Start("FontName", "NoSuchFont")
+                   UI.OnDialog(Sub(dialog) CType(dialog, OptionForm).ButtonOK.PerformClick())
+                   form.OptionMenu.PerformClick()
+                   Assert.Equal("NoSuchFont", Settings.GetSetting(Settings.settingKey.FontName))
+                   Assert.Equal("8", Settings.GetSetting(Settings.settingKey.FontSize))
                End Sub)
     End Sub
 

@@ -30,6 +30,15 @@ Public Class TranslatorTests
         Assert.Equal("English", translator.translationMessages("ID2"))
         Assert.Equal({"ID2"}, translator.modifiedMessages.AllKeys)
         Assert.Equal("Deutsch", translator.modifiedMessages("ID2"))
+
+        ' Tools > Check differences compares the open original with the older one the user picks.
+        UI.Run(Sub()
+                   Dim form As MainForm = UI.Start()
+                   UI.Answer(DialogResult.OK, UI.MakeFile("    10 = ""Open""", "    11 = ""Read the CD and copy every Track to the disk"""))
+                   form.CheckDifferencesMenu.PerformClick()
+                   Assert.Equal("Open file", form.myTranslator.modifiedMessages("ID10"))
+                   Assert.DoesNotContain("ID11", form.myTranslator.modifiedMessages.AllKeys)
+               End Sub)
     End Sub
 
     <Fact>
@@ -48,14 +57,15 @@ Public Class TranslatorTests
     <Fact>
     Sub SaveFile_WrapsLongMessagesAtASpaceOrHard()
         Dim atSpace As String = New String("a"c, 55) & " " & New String("b"c, 10)
-        Dim fileName As String = MakeFile("     1 = """ & New String("c"c, 60) & """", "     2 = """ & atSpace & """", "     3 = """ & New String("x"c, 130) & """")
+        Dim fileName As String = MakeFile("     1 = """ & New String("c"c, 60) & """", "     2 = """ & atSpace & """", "     3 = """ & New String("x"c, 130) & """", "     4 = """ & New String("y"c, 120) & """")
         Dim translator As New EACTranslator
         translator.ReadOriginalFile(fileName)
         translator.ReadTranslationFile(fileName)
         translator.SaveFile(fileName)
         Assert.Equal({"     1 = """ & New String("c"c, 60) & """",
                       "     2 = """ & New String("a"c, 55) & " ""+", "         """ & New String("b"c, 10) & """",
-                      "     3 = """ & New String("x"c, 60) & """+", "         """ & New String("x"c, 60) & """+", "         """ & New String("x"c, 10) & """"},
+                      "     3 = """ & New String("x"c, 60) & """+", "         """ & New String("x"c, 60) & """+", "         """ & New String("x"c, 10) & """",
+                      "     4 = """ & New String("y"c, 60) & """+", "         """ & New String("y"c, 60) & """"},
                      IO.File.ReadAllLines(fileName))
     End Sub
 
@@ -98,10 +108,16 @@ Public Class TranslatorTests
                                                               Return translator.GetFileEncoding(fileName)
                                                           End Function
         Assert.Equal(Text.Encoding.UTF8, encodingOf({&HEF, &HBB, &HBF, 65}))
-        Assert.Equal(Text.Encoding.Unicode, encodingOf({&HFE, &HFF, 0, 65}))
-        Assert.Equal(Text.Encoding.UTF32, encodingOf({0, 0, &HFE, &HFF}))
+        Assert.Equal(Text.Encoding.BigEndianUnicode, encodingOf({&HFE, &HFF, 0, 65}))
+        Assert.Equal(New Text.UTF32Encoding(True, True), encodingOf({0, 0, &HFE, &HFF}))
         Assert.Equal(Text.Encoding.UTF7, encodingOf({&H2B, &H2F, &H76, 65}))
         Assert.Equal(Text.Encoding.Default, encodingOf({65}))
+
+        ' A language file that another program holds open for reading is read all the same.
+        Dim heldFile As String = MakeFile(Sample)
+        Using held As New IO.FileStream(heldFile, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Read)
+            Assert.True(translator.ReadOriginalFile(heldFile))
+        End Using
     End Sub
 
 End Class
