@@ -96,7 +96,7 @@ Public Class EACTranslator
 
   Public Function ReadOriginalFile(ByVal fileName As String) As Boolean
     Dim lineId As Integer
-    Dim actualId As Integer
+    Dim messageId As Integer
     Dim currentMsg As String
     Dim newLineSt As String
     Dim currentLine As String
@@ -121,7 +121,7 @@ Public Class EACTranslator
           lineId += 1
         Loop Until currentLine Is Nothing
         ' maxLines counts only real lines. The Nothing entry at index maxLines and the empty entry
-        ' after it keep the actualId + 1 lookahead in range on the last line.
+        ' after it keep the lineId + 1 lookahead in range on the last line.
         maxLines = lineId - 1
         msgFile.Add(CStr(lineId + 1), String.Empty)
       Catch exc As Exception
@@ -132,34 +132,32 @@ Public Class EACTranslator
     End Using
 
     lineId = 0
-    actualId = 0
     Try
       Do
-        currentMsg = msgFile(actualId)
+        currentMsg = msgFile(lineId)
         ' A message line does not start with "#", is not blank and holds a quote. All other lines
         ' are kept verbatim so SaveFile can reproduce them.
         If Left(currentMsg, 1) <> "#" And Len(Trim(currentMsg)) > 0 And InStr(currentMsg, """") > 0 Then
           status = 0
-          newLineSt = String.Empty
-          lineId = ExtractID(currentMsg)
+          messageId = ExtractID(currentMsg)
           newLineSt = ExtractContent(currentMsg)
           ' ++++ check for multilines split
-          Do While Right(RTrim(msgFile(actualId)), 1) = "+" And ExtractID(msgFile(actualId + 1)) < 0 And Trim(msgFile(actualId + 1)) <> String.Empty
-            actualId += 1
-            currentLine = msgFile(actualId)
+          Do While Right(RTrim(msgFile(lineId)), 1) = "+" And ExtractID(msgFile(lineId + 1)) < 0 And Trim(msgFile(lineId + 1)) <> String.Empty
+            lineId += 1
+            currentLine = msgFile(lineId)
             newLineSt &= ExtractContent(currentLine)
           Loop
-          Dim sID As String = "ID" & lineId.ToString
+          Dim sID As String = "ID" & messageId.ToString
           ' Escaped \n and \" become real characters in memory; SaveFile turns them back.
-          newLineSt = Replace(newLineSt, sLF, String.Concat(vbLf))
-          newLineSt = Replace(newLineSt, sQuote, String.Concat(vbQuote))
+          newLineSt = Replace(newLineSt, sLF, vbLf)
+          newLineSt = Replace(newLineSt, sQuote, vbQuote)
           originalMessages.Add(sID, newLineSt)
           sectionMessages.Add(sID, currentSection)
           ' Continuation lines are not stored, because SaveFile rewraps every message. Each line is
           ' keyed by its own line number, so no two lines share a key.
-          EACLines.Add(CStr(actualId), sID)
+          EACLines.Add(CStr(lineId), sID)
         Else
-          EACLines.Add(CStr(actualId), currentMsg)
+          EACLines.Add(CStr(lineId), currentMsg)
           ' A section banner is three lines: header, name, header. The first header sets status 1,
           ' the name line sets status 2, and the closing header resets to 0.
           If status = 1 Then
@@ -178,8 +176,7 @@ Public Class EACTranslator
           End If
         End If
         lineId += 1
-        actualId += 1
-      Loop Until actualId >= maxLines
+      Loop Until lineId >= maxLines
       ' The version is the last three characters of message 40, or Nothing when there is no such
       ' message.
       oFileVer = originalMessages.Item("ID40")
@@ -208,7 +205,7 @@ Public Class EACTranslator
 
   Public Function ReadFile(ByVal fileName As String, ByVal stringCollection As Collections.Specialized.NameValueCollection) As Boolean
     Dim lineId As Integer
-    Dim actualId As Integer
+    Dim messageId As Integer
     Dim currentMsg As String
     Dim newLineSt As String
     Dim currentLine As String
@@ -238,8 +235,7 @@ Public Class EACTranslator
       Do
         currentMsg = msgFile(lineId)
         If Left(currentMsg, 1) <> "#" And Len(Trim(currentMsg)) > 0 And InStr(currentMsg, """") > 0 Then
-          newLineSt = String.Empty
-          actualId = ExtractID(currentMsg)
+          messageId = ExtractID(currentMsg)
           newLineSt = ExtractContent(currentMsg)
           ' ++++ check for multilines split ++++++++++
           Do While Right(RTrim(msgFile(lineId)), 1) = "+" And ExtractID(msgFile(lineId + 1)) < 0 And Trim(msgFile(lineId + 1)) <> String.Empty
@@ -247,9 +243,9 @@ Public Class EACTranslator
             currentLine = msgFile(lineId)
             newLineSt &= ExtractContent(currentLine)
           Loop
-          Dim sID As String = "ID" & actualId.ToString
-          newLineSt = Replace(newLineSt, sLF, String.Concat(vbLf))
-          newLineSt = Replace(newLineSt, sQuote, String.Concat(vbQuote))
+          Dim sID As String = "ID" & messageId.ToString
+          newLineSt = Replace(newLineSt, sLF, vbLf)
+          newLineSt = Replace(newLineSt, sQuote, vbQuote)
           stringCollection.Add(sID, newLineSt)
         End If
         lineId += 1
@@ -266,7 +262,7 @@ Public Class EACTranslator
   Public Sub SaveFile(ByVal fileName As String)
     Dim newLine As String
     Dim newLineSt As String
-    Dim fileContent As String
+    Dim wholeMessage As String
     Dim cutPos As Integer
     Using resultFile As IO.StreamWriter = New IO.StreamWriter(fileName, False, System.Text.Encoding.Unicode)
       For id As Integer = 0 To EACLines.Count - 1
@@ -279,7 +275,7 @@ Public Class EACTranslator
           newLine = translationMessages.Item(EACLines(id))
           newLine = Replace(newLine, vbLf, sLF)
           newLine = Replace(newLine, vbQuote, sQuote)
-          fileContent = newLine
+          wholeMessage = newLine
           ' A message of exactly msgMaxLength characters still fits on one line.
           If Len(newLine) <= msgMaxLength Then
             resultFile.WriteLine(newLineSt & " = " & """" & newLine & """")
@@ -298,7 +294,7 @@ Public Class EACTranslator
               End If
               ' Only the first chunk carries the id. Later chunks are indented 9 columns, six for
               ' the id plus three for " = ", so their quotes line up.
-              If newLine = fileContent Then
+              If newLine = wholeMessage Then
                 ' Every chunk except the last ends in "+", which is what the readers rejoin.
                 resultFile.WriteLine(newLineSt & " = " & """" & Left(newLine, cutPos) & """" & "+")
               Else
@@ -333,7 +329,6 @@ Public Class EACTranslator
   Private Function ExtractContent(ByVal msgLine As String) As String
     Dim stPos As Integer
     Dim endPos As Integer
-    Dim result As String
     msgLine = Trim(msgLine)
     If msgLine = String.Empty Then
       Return String.Empty
@@ -341,16 +336,15 @@ Public Class EACTranslator
     stPos = InStr(msgLine, """")
     endPos = InStrRev(msgLine, """")
     ' Takes the text between the first and last quote on the trimmed line.
-    result = Mid(msgLine, stPos + 1, endPos - stPos - 1)
-    Return result
+    Return Mid(msgLine, stPos + 1, endPos - stPos - 1)
   End Function
 
   Private Function ExtractID(ByVal msgLine As String) As Integer
-    Dim props As Integer = InStr(msgLine, " = ", CompareMethod.Binary)
+    Dim separatorPos As Integer = InStr(msgLine, " = ", CompareMethod.Binary)
     ' Returns -1 when there is no " = " or a quote comes before it, which marks a continuation
     ' line.
-    If props > 0 And InStr(Left(msgLine, props), """") = 0 Then
-      Return CInt(Trim(Left(msgLine, props - 1)))
+    If separatorPos > 0 And InStr(Left(msgLine, separatorPos), """") = 0 Then
+      Return CInt(Trim(Left(msgLine, separatorPos - 1)))
     End If
     Return -1
   End Function
@@ -371,15 +365,15 @@ Public Class EACTranslator
     Dim file As FileStream = New FileStream(srcFile, FileMode.Open, FileAccess.Read)
     file.Read(buffer, 0, 5)
     file.Close()
-    If buffer(0) = &HEFS AndAlso buffer(1) = &HBBS AndAlso buffer(2) = &HBFS Then
+    If buffer(0) = &HEF AndAlso buffer(1) = &HBB AndAlso buffer(2) = &HBF Then
       encResult = Encoding.UTF8
-    ElseIf buffer(0) = &HFES AndAlso buffer(1) = &HFFS Then
+    ElseIf buffer(0) = &HFE AndAlso buffer(1) = &HFF Then
       encResult = Encoding.BigEndianUnicode
-    ElseIf buffer(0) = &HFFS AndAlso buffer(1) = &HFES Then
+    ElseIf buffer(0) = &HFF AndAlso buffer(1) = &HFE Then
       encResult = Encoding.Unicode
-    ElseIf buffer(0) = 0 AndAlso buffer(1) = 0 AndAlso buffer(2) = &HFES AndAlso buffer(3) = &HFFS Then
+    ElseIf buffer(0) = 0 AndAlso buffer(1) = 0 AndAlso buffer(2) = &HFE AndAlso buffer(3) = &HFF Then
       encResult = New UTF32Encoding(True, True)
-    ElseIf buffer(0) = &H2BS AndAlso buffer(1) = &H2FS AndAlso buffer(2) = &H76S Then
+    ElseIf buffer(0) = &H2B AndAlso buffer(1) = &H2F AndAlso buffer(2) = &H76 Then
       encResult = Encoding.UTF7
     End If
     Return encResult
