@@ -114,7 +114,6 @@ Public Class MainForm
 
         Dim normalL As Integer
         Dim translationL As Integer
-        Dim ratio As Integer
 
         ' Every keystroke is written straight into translationMessages under the current key, so
         ' the collection always mirrors the box. There is no separate commit step. With no original
@@ -132,12 +131,11 @@ Public Class MainForm
         'Size indicator
         normalL = OriginalRichTextBox.TextLength
         translationL = TranslationRichTextBox.TextLength
-        ratio = translationL
 
         ' The cases are tried in order. Empty shows no icon, up to the original length is green,
         ' up to 130% is yellow, and beyond that is red. Example: with an original of 100
         ' characters, 120 is yellow and 131 is red.
-        Select Case ratio
+        Select Case translationL
             Case 0
                 IndicatorLabel.Image = Nothing
             Case Is <= normalL
@@ -321,8 +319,8 @@ Public Class MainForm
         Dim myFont As Font
 
         myFont = New System.Drawing.Font(myFontName, CInt(myFontSize))
-        OriginalRichTextBox.Font() = myFont
-        TranslationRichTextBox.Font() = myFont
+        OriginalRichTextBox.Font = myFont
+        TranslationRichTextBox.Font = myFont
 
     End Sub
 
@@ -415,16 +413,16 @@ Public Class MainForm
         SectionLbl.Text = myTranslator.sectionMessages(myTranslator.originalMessages.GetKey(currentPosition))
 
         'Checking blank-like character at the begin or the end of the message
-        Dim editing As Integer = 0
+        Dim spaceCount As Integer = 0
         Dim tmpStr As String = OriginalRichTextBox.Text
         ' VB Trim removes spaces only, so tabs and line breaks are not counted. Example: "  Open "
         ' reports 2 spaces before and 1 after.
         If ((Len(tmpStr) - Len(Trim(tmpStr))) > 0) Then
             LeftStatusLabel.Text = String.Empty
-            editing = Len(tmpStr) - Len(LTrim(tmpStr))
-            If editing > 0 Then LeftStatusLabel.Text = editing & " space(s) before the message. "
-            editing = Len(tmpStr) - Len(RTrim(tmpStr))
-            If editing > 0 Then LeftStatusLabel.Text &= editing & " space(s) after the message. "
+            spaceCount = Len(tmpStr) - Len(LTrim(tmpStr))
+            If spaceCount > 0 Then LeftStatusLabel.Text = spaceCount & " space(s) before the message. "
+            spaceCount = Len(tmpStr) - Len(RTrim(tmpStr))
+            If spaceCount > 0 Then LeftStatusLabel.Text &= spaceCount & " space(s) after the message. "
         Else
             LeftStatusLabel.Text = String.Empty
         End If
