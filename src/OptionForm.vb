@@ -8,12 +8,9 @@ Public Class OptionForm
 #Region "Perform actions on load"
     Private Sub OptionForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim collection As New System.Drawing.Text.InstalledFontCollection
-        Dim testFont As Font
         Dim f As FontFamily
 
         ' load list of names of the installed fonts
-        testFont = New Font(FontFamily.GenericSansSerif, 14, FontStyle.Regular)
-
         For Each f In collection.Families
             Me.FontComboBox.Items.Add(f.Name)
         Next
@@ -39,9 +36,9 @@ Public Class OptionForm
     Private Sub ButtonOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOK.Click
         ' point of appearance; with no font selected, the current name is kept
         If FontComboBox.SelectedItem IsNot Nothing Then MainForm.myFontName = FontComboBox.SelectedItem.ToString
-        Global.EACtranslator.Settings.SetSetting(Settings.settingKey.FontName, MainForm.myFontName)
+        Settings.SetSetting(Settings.settingKey.FontName, MainForm.myFontName)
         MainForm.myFontSize = SizeComboBox.SelectedItem.ToString
-        Global.EACtranslator.Settings.SetSetting(Settings.settingKey.FontSize, MainForm.myFontSize)
+        Settings.SetSetting(Settings.settingKey.FontSize, MainForm.myFontSize)
         ' Applied after both name and size are set, so the main form gets them together.
         MainForm.SetFont()
 
@@ -49,23 +46,23 @@ Public Class OptionForm
         MainForm.myTranslator.MessageLength = LengthTextBox.Text
         ' Saved from the property rather than the text box, so the stored text is the value the
         ' translator holds.
-        Global.EACtranslator.Settings.SetSetting(Settings.settingKey.MessageLength, MainForm.myTranslator.MessageLength.ToString)
+        Settings.SetSetting(Settings.settingKey.MessageLength, MainForm.myTranslator.MessageLength.ToString)
         MainForm.myTranslator.RestrictedHeader = HeaderTextBox.Text
-        Global.EACtranslator.Settings.SetSetting(Settings.settingKey.RestrictedWordsHeader, MainForm.myTranslator.RestrictedHeader)
+        Settings.SetSetting(Settings.settingKey.RestrictedWordsHeader, MainForm.myTranslator.RestrictedHeader)
         MainForm.myTranslator.LFChar = LFTextBox.Text
-        Global.EACtranslator.Settings.SetSetting(Settings.settingKey.LFChar, MainForm.myTranslator.LFChar)
+        Settings.SetSetting(Settings.settingKey.LFChar, MainForm.myTranslator.LFChar)
         MainForm.myTranslator.QuoteChar = QuoteTextBox.Text
-        Global.EACtranslator.Settings.SetSetting(Settings.settingKey.QuoteChar, MainForm.myTranslator.QuoteChar)
+        Settings.SetSetting(Settings.settingKey.QuoteChar, MainForm.myTranslator.QuoteChar)
         MainForm.myTranslator.SectionSharp = SectionTextBox.Text
-        Global.EACtranslator.Settings.SetSetting(Settings.settingKey.SectionHeader, MainForm.myTranslator.SectionSharp)
+        Settings.SetSetting(Settings.settingKey.SectionHeader, MainForm.myTranslator.SectionSharp)
         MainForm.ftpURL = FTPTextBox.Text
-        Global.EACtranslator.Settings.SetSetting(Settings.settingKey.FtpLocation, MainForm.ftpURL)
+        Settings.SetSetting(Settings.settingKey.FtpLocation, MainForm.ftpURL)
         MainForm.helpURL = HelpTextBox.Text
-        Global.EACtranslator.Settings.SetSetting(Settings.settingKey.HelpLocation, MainForm.helpURL)
+        Settings.SetSetting(Settings.settingKey.HelpLocation, MainForm.helpURL)
 
         MainForm.useLastFolder = FolderCheckBox.Checked
         ' CStr turns the flag into "True" or "False".
-        Global.EACtranslator.Settings.SetSetting(Settings.settingKey.UseLastFolder, CStr(MainForm.useLastFolder))
+        Settings.SetSetting(Settings.settingKey.UseLastFolder, CStr(MainForm.useLastFolder))
     End Sub
 
 #End Region
